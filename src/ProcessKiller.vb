@@ -194,6 +194,7 @@ Public Class ProcessKiller
     Private Sub MenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem4.Click
         Dim dlgAbout As New AboutPK
         dlgAbout.ShowDialog()
+        dlgAbout.Dispose()
     End Sub
     Private Sub TimerRefresh_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerRefresh.Tick
         Dim NewProcesses() As Process

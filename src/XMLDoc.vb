@@ -19,6 +19,8 @@ Module XMLDoc
         If StartPos <> 0 Then
             StartPos = StartPos + Len(Tag)
             EndPos = InStr(StartPos, Source, ClosingTag, CompareMethod.Text)
+            ' An unclosed pair runs to the end of Source.
+            If EndPos = 0 Then EndPos = Len(Source) + 1
             Length = EndPos - StartPos
             CutSection = EndPos + Len(ClosingTag)
             ReturnMe = Mid(Source, StartPos, Length)

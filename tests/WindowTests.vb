@@ -85,10 +85,14 @@ Public Class WindowTests
     End Sub
 
     <Fact>
-    Public Sub LoadReadsEveryProtectPairWhateverTheCaseOfItsTags()
+    Public Sub LoadReadsEveryProtectPairWhateverTheCaseOfItsTagsAndAnUnclosedLastOne()
         File.WriteAllText("killer.ini", "notes <PROTECT>Alpha</PROTECT> between <protect>beta</Protect>" & vbCrLf & "<PROTECT>gamma</PROTECT> end")
         Using Killer As ProcessKiller = Open()
             Assert.Equal(Vital.Concat({"alpha", "beta", "gamma"}), Names(Killer, "ListSafe"))
+        End Using
+        File.WriteAllText("killer.ini", "<PROTECT>tail</PROTECT>" & vbCrLf & "<PROTECT>ye")
+        Using Killer As ProcessKiller = Open()
+            Assert.Equal(Vital.Concat({"tail", "ye"}), Names(Killer, "ListSafe"))
         End Using
     End Sub
 
