@@ -43,12 +43,10 @@ Module XMLDoc
     ''' Case-insensitive, anywhere in Source; empty Tag or Source gives False.
     ''' </summary>
     Public Function TagFind(ByVal Tag As String, ByVal Source As String) As Boolean
-        Dim ReturnThis As String
         If Source = "" Or Tag = "" Then
             Return False
         End If
-        ReturnThis = CStr(InStr(1, Source, Tag, CompareMethod.Text))
-        If CDbl(ReturnThis) Then
+        If InStr(1, Source, Tag, CompareMethod.Text) <> 0 Then
             Return True
         Else
             Return False
